@@ -167,8 +167,8 @@ Public Class frmSay
                 ' command line the async bit is left off so speech finishes before the form
                 ' closes.
                 Flag += 32
-                If Text.Contains("@clear@") Then
-                    Text = Text.Replace("@clear@", "")
+                If SpeechBox.Text.Contains("@clear@") Then
+                    SpeechBox.Text = SpeechBox.Text.Replace("@clear@", "")
                     ' Flag 2 purges queued speech and drops the other bits, so this call is
                     ' synchronous.
                     Flag = 2
