@@ -29,8 +29,9 @@ Public Class FormTests
     Private Shared Sub Answer(ByVal path As String)
         Dim typist As New Timer With {.Interval = 500}
         AddHandler typist.Tick, Sub()
+                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(w) w.AcceptButton IsNot Nothing)
+                                    If dialog Is Nothing Then Return
                                     typist.Stop()
-                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form).First(Function(w) w.AcceptButton IsNot Nothing)
                                     dialog.ActiveControl.Text = path
                                     dialog.AcceptButton.PerformClick()
                                 End Sub
