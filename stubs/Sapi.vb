@@ -91,8 +91,6 @@ Public Class SpFileStream
     End Sub
 
     Public Sub Close()
-        ' With nothing spoken, espeak-ng's format: 16-bit mono at 22050 Hz.
-        If Format Is Nothing Then Format = New Byte() {1, 0, 1, 0, &H22, &H56, 0, 0, &H44, &HAC, 0, 0, 2, 0, 16, 0}
         Using file As New IO.BinaryWriter(IO.File.Create(FileName))
             file.Write(Text.Encoding.ASCII.GetBytes("RIFF"))
             file.Write(CInt(4 + 8 + Format.Length + 8 + Data.Length))
