@@ -16,7 +16,7 @@ Public Class frmSay
         Dim voicestring As String = ""
         text = Translate(text)
 
-        If text.Contains("@cmd:") Then 'Handle Voice commands
+        If text.Contains("@cmd:") AndAlso text.IndexOf("@", text.IndexOf("@cmd:") + 1) > 0 Then 'Handle Voice commands
             pos = text.IndexOf("@cmd:")
             ' Text before the marker is spoken first, so the voice change applies only to what
             ' follows it.
@@ -39,7 +39,7 @@ Public Class frmSay
     Public Sub VoiceCommand(ByVal command As String, ByVal VoiceObject As Object)
         Dim pos As Int64 = 0
         Dim voicestring As String = ""
-        Select Case command.Substring(0, 1)
+        Select Case Strings.Left(command, 1)
             Case ":" 'Text voice command toggle
                 ' A second colon separates several names. For example, ":male:sam" applies male,
                 ' then recurses on ":sam".
@@ -150,8 +150,11 @@ Public Class frmSay
         ' is closed only after all audio is written.
         stream.open(SaveFileName, 3)
         txt.audiooutputstream = stream
-        Speak(SpeechBox.Text, txt, 0&)
-        stream.close()
+        Try
+            Speak(SpeechBox.Text, txt, 0&)
+        Finally
+            stream.close()
+        End Try
 
 
     End Sub
@@ -203,6 +206,7 @@ Public Class frmSay
             Loop While file.ReadLine IsNot Nothing
         Catch ex As Exception
         End Try
+        file.Close()
 
         Return output
     End Function
@@ -312,8 +316,7 @@ Public Class frmSay
             End If
         Else
 
-            OpenFile.ShowDialog()
-            If OpenFile.CheckFileExists = True And OpenFile.FileName.Trim <> "" Then
+            If OpenFile.ShowDialog() = DialogResult.OK And OpenFile.CheckFileExists = True And OpenFile.FileName.Trim <> "" Then
                 tbFileName.Text = OpenFile.FileName
                 SpeechBox.Text = ReadFile(OpenFile.FileName)
             End If
@@ -335,16 +338,16 @@ Public Class frmSay
         Dim txt = CreateObject("sapi.spvoice")
         Dim filename As String
 
-        SaveFileD.ShowDialog()
-        If SaveFileD.FileName.Trim <> "" Then
+        If SaveFileD.ShowDialog() = DialogResult.OK And SaveFileD.FileName.Trim <> "" Then
             filename = SaveFileD.FileName
             stream.open(filename, 3)
             txt.audiooutputstream = stream
 
-            Speak(SpeechBox.Text, txt, 0&)
-
-
-            stream.close()
+            Try
+                Speak(SpeechBox.Text, txt, 0&)
+            Finally
+                stream.close()
+            End Try
         End If
 
     End Sub

@@ -25,13 +25,17 @@ Public Class FormTests
         Return speakers.ToString.Replace(vbCrLf, vbLf)
     End Function
 
-    ''' <summary>Types the path into the file dialog that the next click opens, and accepts it.</summary>
+    ''' <summary>Types the path into the file dialog that the next click opens, and accepts it; with no path, cancels it.</summary>
     Private Shared Sub Answer(ByVal path As String)
         Dim typist As New Timer With {.Interval = 500}
         AddHandler typist.Tick, Sub()
                                     Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(w) w.AcceptButton IsNot Nothing)
                                     If dialog Is Nothing Then Return
                                     typist.Stop()
+                                    If path Is Nothing Then
+                                        dialog.CancelButton.PerformClick()
+                                        Return
+                                    End If
                                     dialog.ActiveControl.Text = path
                                     dialog.AcceptButton.PerformClick()
                                 End Sub
@@ -56,9 +60,10 @@ Public Class FormTests
 
     <Fact>
     Public Sub VoiceMarkersSwitchTheVoiceForTheRestOfTheText()
-        Say.SpeechBox.Text = "one @cmd:female@two @cmd:male@three @cmd:sam@four @cmd:female:sam@five @cmd:nobody@six"
+        Say.SpeechBox.Text = "one @cmd:female@two @cmd:male@three @cmd:sam@four @cmd:female:sam@five @cmd:nobody@six @cmd:@seven @cmd:male"
         Assert.Equal("Microsoft Mike: one " & vbLf & "Microsoft Mary: two " & vbLf & "Microsoft Mike: three " & vbLf &
-                     "Microsoft Sam: four " & vbLf & "Microsoft Sam: five " & vbLf & "Microsoft Sam: six" & vbLf, Spoken(Say.btnEnter))
+                     "Microsoft Sam: four " & vbLf & "Microsoft Sam: five " & vbLf & "Microsoft Sam: six " & vbLf &
+                     "Microsoft Sam: seven @cmd:male" & vbLf, Spoken(Say.btnEnter))
     End Sub
 
     <Fact>
@@ -119,6 +124,11 @@ Public Class FormTests
         Click(Say.LoadFile)
         Assert.Equal(chosen, Say.tbFileName.Text)
         Assert.Equal("chosen", Say.SpeechBox.Text)
+
+        Say.tbFileName.Text = file & ".missing"
+        Answer(Nothing)
+        Click(Say.LoadFile)
+        Assert.Equal("chosen", Say.SpeechBox.Text)
     End Sub
 
     <Fact>
@@ -128,7 +138,13 @@ Public Class FormTests
         Say.SpeechBox.Text = "hello there"
         Answer(wav)
         Assert.Equal("", Spoken(Say.SaveFile))
-        Assert.True(New IO.FileInfo(wav).Length > 10000)
+        Dim length As Long = New IO.FileInfo(wav).Length
+        Assert.True(length > 10000)
+
+        Say.SpeechBox.Text = "a much longer text that a cancelled dialog must not write"
+        Answer(Nothing)
+        Click(Say.SaveFile)
+        Assert.Equal(length, New IO.FileInfo(wav).Length)
     End Sub
 
     <Fact>
