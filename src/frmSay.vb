@@ -6,7 +6,7 @@ Public Class frmSay
     ''' One voice is shared by the Speak and Pause buttons, so pause and resume act on what was
     ''' spoken.
     ''' </summary>
-    Dim voic = CreateObject("SAPI.SpVoice")
+    Dim Voice = CreateObject("SAPI.SpVoice")
     Dim FileName As String
     Dim SaveFileName As String
     Dim ProcessCommandLine As Boolean = False
@@ -176,7 +176,7 @@ Public Class frmSay
                     ' synchronous.
                     Flag = 2
                 End If
-                Speak(SpeechBox.Text, voic, Flag)
+                Speak(SpeechBox.Text, Voice, Flag)
             Case 1 'Do Nothing
                 btnEnter.Tag = 0
                 btnEnter.Text = "Speak"
@@ -289,11 +289,11 @@ Public Class frmSay
             ' Tag 0 means speaking and 1 means paused. Only the form's voice is paused, not file
             ' output.
             Case 0 'Pause
-                voic.pause()
+                Voice.pause()
                 Pause.Tag = 1
                 Pause.Text = "Resume"
             Case 1
-                voic.Resume()
+                Voice.Resume()
                 Pause.Tag = 0
                 Pause.Text = "Pause"
         End Select
