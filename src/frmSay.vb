@@ -145,13 +145,13 @@ Public Class frmSay
         Dim stream = CreateObject("sapi.spfilestream")
         ' A separate voice keeps the form's voice, its pause state and any voice-marker changes
         ' apart from the file output.
-        Dim txt = CreateObject("sapi.spvoice")
+        Dim fileVoice = CreateObject("sapi.spvoice")
         ' Mode 3 creates the file for writing. Flag 0 below makes Speak synchronous, so the stream
         ' is closed only after all audio is written.
         stream.open(SaveFileName, 3)
-        txt.audiooutputstream = stream
+        fileVoice.audiooutputstream = stream
         Try
-            Speak(SpeechBox.Text, txt, 0&)
+            Speak(SpeechBox.Text, fileVoice, 0&)
         Finally
             stream.close()
         End Try
@@ -335,16 +335,16 @@ Public Class frmSay
 
     Private Sub SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFile.Click
         Dim stream = CreateObject("sapi.spfilestream")
-        Dim txt = CreateObject("sapi.spvoice")
+        Dim fileVoice = CreateObject("sapi.spvoice")
         Dim filename As String
 
         If SaveFileD.ShowDialog() = DialogResult.OK And SaveFileD.FileName.Trim <> "" Then
             filename = SaveFileD.FileName
             stream.open(filename, 3)
-            txt.audiooutputstream = stream
+            fileVoice.audiooutputstream = stream
 
             Try
-                Speak(SpeechBox.Text, txt, 0&)
+                Speak(SpeechBox.Text, fileVoice, 0&)
             Finally
                 stream.close()
             End Try
