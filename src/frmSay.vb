@@ -226,47 +226,47 @@ Public Class frmSay
         Return Text
     End Function
     Public Function SpeakTime() As String
-        Dim temp1 As String = ""
-        Dim temp2 As String = ""
-        Dim temp3 As String = ""
+        Dim HourText As String = ""
+        Dim MinuteText As String = ""
+        Dim Suffix As String = ""
         Dim Hour As Int64 = DateAndTime.Hour(Now)
         Dim Minute As Int64 = DateAndTime.Minute(Now)
 
         ' Examples: 0:00 gives " 12  o'clock  midnight", 13:05 gives "1  o 5  pm" and 9:30 gives
         ' "9 30  am".
         If Hour = 0 Then
-            temp1 = " 12"
-            temp3 = " am"
+            HourText = " 12"
+            Suffix = " am"
         End If
         If Hour >= 1 And Hour < 12 Then
-            temp1 = Hour
-            temp3 = " am"
+            HourText = Hour
+            Suffix = " am"
         End If
         If Hour >= 12 Then
             If Hour = 12 Then
-                temp1 = "12"
+                HourText = "12"
             Else
-                temp1 = CStr(Hour - 12)
+                HourText = CStr(Hour - 12)
             End If
-            temp3 = " pm"
+            Suffix = " pm"
         End If
         If Minute = 0 Then
-            temp2 = " o'clock"
+            MinuteText = " o'clock"
             If Hour = 0 Then
-                temp3 = " midnight"
+                Suffix = " midnight"
             End If
             If Hour = 12 Then
-                temp3 = " noon"
+                Suffix = " noon"
             End If
         End If
         If Minute >= 1 And Minute <= 9 Then
-            temp2 = " o " & Minute
+            MinuteText = " o " & Minute
         End If
         If Minute >= 10 Then
-            temp2 = Minute
+            MinuteText = Minute
         End If
 
-        Return temp1 & " " & temp2 & " " & temp3
+        Return HourText & " " & MinuteText & " " & Suffix
     End Function
     Public Function SpeakMemoryUsed() As String
         Dim mem As Int64 = 0
