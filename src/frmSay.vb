@@ -88,7 +88,7 @@ Public Class frmSay
         For i = 0 To My.Application.CommandLineArgs.Count - 1
             Select Case My.Application.CommandLineArgs.Item(i)(0)
                 Case "/"
-                    Dim command As String = My.Application.CommandLineArgs.Item(i).ToString
+                    Dim command As String = My.Application.CommandLineArgs.Item(i)
                     Select Case command
                         Case "/f"
                             If i + 1 < My.Application.CommandLineArgs.Count Then
@@ -246,7 +246,7 @@ Public Class frmSay
             If Hour = 12 Then
                 HourText = "12"
             Else
-                HourText = CStr(Hour - 12)
+                HourText = Hour - 12
             End If
             Suffix = " pm"
         End If
@@ -274,7 +274,7 @@ Public Class frmSay
         ' Divides by 1024, then by 1000. For example, 2,048,000,000 bytes in use gives "2000
         ' megs".
         mem = CLng((My.Computer.Info.TotalPhysicalMemory - My.Computer.Info.AvailablePhysicalMemory) / 1024 / 1000)
-        Return CStr(mem) & " megs"
+        Return mem & " megs"
     End Function
     Private Sub SpeechBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SpeechBox.KeyDown
     End Sub
@@ -336,11 +336,9 @@ Public Class frmSay
     Private Sub SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFile.Click
         Dim stream = CreateObject("sapi.spfilestream")
         Dim fileVoice = CreateObject("sapi.spvoice")
-        Dim filename As String
 
         If SaveFileD.ShowDialog() = DialogResult.OK And SaveFileD.FileName.Trim <> "" Then
-            filename = SaveFileD.FileName
-            stream.open(filename, 3)
+            stream.open(SaveFileD.FileName, 3)
             fileVoice.audiooutputstream = stream
 
             Try
