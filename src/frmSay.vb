@@ -334,18 +334,8 @@ Public Class frmSay
     End Sub
 
     Private Sub SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFile.Click
-        Dim stream = CreateObject("sapi.spfilestream")
-        Dim fileVoice = CreateObject("sapi.spvoice")
-
         If SaveFileD.ShowDialog() = DialogResult.OK And SaveFileD.FileName.Trim <> "" Then
-            stream.open(SaveFileD.FileName, 3)
-            fileVoice.audiooutputstream = stream
-
-            Try
-                Speak(SpeechBox.Text, fileVoice, 0&)
-            Finally
-                stream.close()
-            End Try
+            OutputToFile(SaveFileD.FileName)
         End If
 
     End Sub
